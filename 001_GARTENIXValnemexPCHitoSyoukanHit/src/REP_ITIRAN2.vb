@@ -88,7 +88,7 @@ Public Class REP_ITIRAN2
         End If
 
         fld自己負担額.Text = "\" & Format(loRS.Fields("自己負担額").Value, "#,###,###,###")
-        fld実診療年月.Text = CStr(DateMethod.DateTimeToWarekiAlphabet(loRS.Fields("実診療年月").Value, DateMethod.WarekiAlphabetType.warekialphabet1)).Replace("/", ".") & ""
+        fld実診療年月.Text = CStr(DateMethod.DateTimeToWarekiAlphabet(loRS.Fields("実診療年月").Value, DateMethod.WarekiAlphabetType.ggyyMM)).Replace("/", ".") & ""
         fld診療科.Text = "" & loRS.Fields("診療科").Value
         fld公費1.Text = "" & loRS.Fields("公費1").Value
         fld公費2.Text = "" & loRS.Fields("公費2").Value
@@ -108,12 +108,12 @@ Public Class REP_ITIRAN2
     Private Sub PageHeader_Format(ByVal sender As Object, ByVal e As EventArgs) Handles PageHeader.Format
         ' This takes the first character of the era-letter form and uses it in place of the first
         ' two characters of the kanji form.
-        Dim wgraings As String = DateMethod.DateTimeToWarekiAlphabet(gbRequest, DateMethod.WarekiAlphabetType.warekialphabet1).Substring(0, 1)
-        lbl請求月.Text = wgraings & DateMethod.DateTimeToWarekiKanji(gbRequest, DateMethod.WarekiKanjiType.warekikanji2).Substring(2)
+        Dim wgraings As String = DateMethod.DateTimeToWarekiAlphabet(gbRequest, DateMethod.WarekiAlphabetType.ggyyMM).Substring(0, 1)
+        lbl請求月.Text = wgraings & DateMethod.DateTimeToWarekiKanji(gbRequest, DateMethod.WarekiKanjiType.ggyyMM).Substring(2)
 
         Dim wDate As Date = Now()
-        wgraings = DateMethod.DateTimeToWarekiAlphabet(wDate, DateMethod.WarekiAlphabetType.warekialphabet1).Substring(0, 1)
-        lbl印刷日.Text = wgraings & DateMethod.DateTimeToWarekiKanji(wDate, DateMethod.WarekiKanjiType.warekikanji3).Substring(2)
+        wgraings = DateMethod.DateTimeToWarekiAlphabet(wDate, DateMethod.WarekiAlphabetType.ggyyMM).Substring(0, 1)
+        lbl印刷日.Text = wgraings & DateMethod.DateTimeToWarekiKanji(wDate, DateMethod.WarekiKanjiType.ggyyMMdd).Substring(2)
 
         fldPage.Text = PageNumber
 
