@@ -108,17 +108,23 @@ Namespace GrapeCity.ActiveReports
             RaiseEvent ReportStart(Me, EventArgs.Empty)
             Dim header As Section = Find(Of PageHeader)()
             Dim footer As Section = Find(Of PageFooter)()
+            ' 最初のデータ行は、各セクションの書式設定より前に取得する
+            Dim args As FetchEventArgs = Fetch()
             NewPage(header, Find(Of ReportHeader)())
-            Do
-                Dim args As New FetchEventArgs
-                RaiseEvent FetchData(Me, args)
-                If args.EOF Then Exit Do
+            Do Until args.EOF
                 Lay(Find(Of Detail)(), header, footer)
+                args = Fetch()
             Loop
             Lay(Find(Of ReportFooter)(), header, footer)
             EndPage(footer)
             RaiseEvent ReportEnd(Me, EventArgs.Empty)
         End Sub
+
+        Private Function Fetch() As FetchEventArgs
+            Dim args As New FetchEventArgs
+            RaiseEvent FetchData(Me, args)
+            Return args
+        End Function
 
         Private Function Find(Of T As Section)() As Section
             Return Sections.Find(Function(s) TypeOf s Is T)
@@ -308,6 +314,7 @@ Namespace GrapeCity.ActiveReports.Viewer.Win
                     If If(t.Style, "").Contains("text-align: right") Then sf.Alignment = StringAlignment.Far
                     If If(t.Style, "").Contains("text-align: center") Then sf.Alignment = StringAlignment.Center
                     sf.LineAlignment = StringAlignment.Far
+                    If If(t.Style, "").Contains("white-space: nowrap") Then sf.FormatFlags = StringFormatFlags.NoWrap
                     Dim r As New RectangleF(t.Bounds.X * Dpi, top + t.Bounds.Y * Dpi, t.Bounds.Width * Dpi, t.Bounds.Height * Dpi)
                     g.DrawString(t.Text, f, Brushes.Black, r, sf)
                 End Using

@@ -1185,7 +1185,7 @@ Friend Class Frm_Menu
         ' The log is opened shared in append mode and closed after each line.
         FileOpen(4, loErrLogPass, OpenMode.Append, OpenAccess.Default, OpenShare.Shared)
         If wkErrKind = 1 Then         'レコードエラー(項目値不良)
-            loStr = VB6.Format(loFileName, "!@@@@@@@@@@@@@@@@@@@@@@") & "/エラー/" _
+            loStr = VB6.Format(loFileNM, "!@@@@@@@@@@@@@@@@@@@@@@") & "/エラー/" _
                             & VB6.Format(wkErrItem, "!@@@@@@@@@@@@@@@@@@@@@@@@@@@@@@@") & "/" & loRec
 
         ElseIf wkErrKind = 2 Then     'ワーニング(警告)
