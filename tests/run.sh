@@ -1,0 +1,8 @@
+#!/bin/bash
+# すべてをビルドし、Mono と Xvfb の上でテストを実行する
+set -euo pipefail
+cd "$(dirname "$0")/.."
+dotnet build HitoSyoukan.slnx -nologo -v quiet
+runner="$(dotnet nuget locals global-packages --list | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+export MONO_IOMAP=all PATH="$PWD/stubs:$PATH"
+xvfb-run -a mono "$runner" tests/bin/Debug/net48/Tests.dll -noshadow
