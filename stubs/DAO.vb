@@ -152,19 +152,19 @@ Namespace DAO
             If _buffer Is Nothing Then Throw New InvalidOperationException("AddNew または Edit を実行していません。")
             If _table = "" Then Throw New InvalidOperationException("スナップショットは更新できません。")
             Using cmd As New SqliteCommand(_con)
-                Dim cols As New List(Of String)
+                Dim cols As New List(Of Integer)
                 For i As Integer = 1 To _names.Count - 1
                     If _adding AndAlso IsDBNull(_buffer(i)) Then Continue For
                     cmd.Parameters.AddWithValue("@p" & i, _buffer(i))
-                    cols.Add(i.ToString)
+                    cols.Add(i)
                 Next
                 If _adding Then
-                    cmd.CommandText = "INSERT INTO " & _table & " (" & String.Join(",", cols.ConvertAll(Function(c) "[" & _names(CInt(c)) & "]")) &
+                    cmd.CommandText = "INSERT INTO " & _table & " (" & String.Join(",", cols.ConvertAll(Function(c) "[" & _names(c) & "]")) &
                         ") VALUES (" & String.Join(",", cols.ConvertAll(Function(c) "@p" & c)) & "); SELECT last_insert_rowid();"
                     _buffer(0) = cmd.ExecuteScalar()
                     _rows.Add(_buffer)
                 Else
-                    cmd.CommandText = "UPDATE " & _table & " SET " & String.Join(",", cols.ConvertAll(Function(c) "[" & _names(CInt(c)) & "] = @p" & c)) &
+                    cmd.CommandText = "UPDATE " & _table & " SET " & String.Join(",", cols.ConvertAll(Function(c) "[" & _names(c) & "] = @p" & c)) &
                         " WHERE rowid = @id"
                     cmd.Parameters.AddWithValue("@id", _buffer(0))
                     cmd.ExecuteNonQuery()
