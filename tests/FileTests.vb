@@ -52,7 +52,8 @@ Public Class FileTests
             "1,50603,0110113719,2,3",
             "2,0110113710,1,50603,1,2,123456789,山田花子,4150101,1,06123456,2,3,5,1000,3000,50603,,",
             "2,0110113719,1,50603,1,2,123456789,山田花子,4150101,1,06123456,2,4,5,1000,3000,50603,,",
-            "2,0110113719,1,50603,2,2,222222222,佐藤次郎,4200515,1,06123456,2,3,5,1000,9000,50603,,"})
+            "2,0110113719,1,50603,2,2,222222222,佐藤次郎,4200515,1,06123456,2,3,5,1000,9000,50603,,",
+            "2,0110113719,1,50603,3,2,333333333,鈴木一郎,4300101,1,06123456,1,2,20,25000,50000,50603,,"})
         Dim menu As New Frm_Menu
         Using c As New DialogCatcher
             CallMenu(menu, "losubFdChk")
@@ -62,6 +63,7 @@ Public Class FileTests
             Dim lines() As String = File.ReadAllLines(log.Replace("\"c, Path.DirectorySeparatorChar))
             Assert.Equal("ひとり親家庭等医療　ＦＤデータ確認リスト", lines(0))
             Assert.StartsWith("ファイル名", lines(2))
+            '範囲内の自己負担額の行(点数×割合が Short を超える入院分)は何も書かない
             Assert.Equal(4, lines.Length - 3)
             Assert.StartsWith(FileName & " /エラー/ヘッダーの項目数が不足です", lines(3))
             Assert.StartsWith(FileName & " /ﾜｰﾆﾝｸﾞ/★★★医療機関番号の番号不正", lines(4))

@@ -677,8 +677,8 @@ Friend Class Frm_Menu
 		Dim rs As Recordset
         Dim loSYMD2 As String
         Dim loSYMD2H As String
-		Dim loSS As Short
-		Dim loKS As Short
+		Dim loSS As Long
+		Dim loKS As Long
 		
 		' loSYMD2 is the request month and loSYMD2H is the month before it. A data month later
 		' than the request month is an error. A month that differs from the month before is a
@@ -1081,15 +1081,14 @@ Friend Class Frm_Menu
                 ' Worked bounds for record kind 4, where p is points times ratio: loKS is 0.1p
                 ' minus 0.1p, which is 0, and loSS is 0.2p. For example, 1000 points at ratio 3
                 ' gives p = 3000, so the payment must lie between 0 and 600.
-                loKS = CShort(Int(loString(15)) * Int(loString(13)) * 0.1 - Int(loString(15)) * Int(loString(13)) * 0.1)
-                loSS = CShort(Int(loString(15)) * Int(loString(13)) * 0.1 + Int(loString(15)) * Int(loString(13)) * 0.1)
+                loKS = CLng(Int(loString(15)) * Int(loString(13)) * 0.1 - Int(loString(15)) * Int(loString(13)) * 0.1)
+                loSS = CLng(Int(loString(15)) * Int(loString(13)) * 0.1 + Int(loString(15)) * Int(loString(13)) * 0.1)
             Else
                 ' Worked bounds for record kind 2: the payment must lie within ten percent of
                 ' points times ratio. For example, 1000 points at ratio 3 gives 3000, so the
-                ' allowed range is 2700 to 3300. Both bounds must fit a Short. Above 32767, CShort
-                ' raises OverflowException; for example, 11000 points at ratio 3 gives 36300.
-                loKS = CShort(Int(loString(15)) * Int(loString(13)) - Int(loString(15)) * Int(loString(13)) * 0.1)
-                loSS = CShort(Int(loString(15)) * Int(loString(13)) + Int(loString(15)) * Int(loString(13)) * 0.1)
+                ' allowed range is 2700 to 3300.
+                loKS = CLng(Int(loString(15)) * Int(loString(13)) - Int(loString(15)) * Int(loString(13)) * 0.1)
+                loSS = CLng(Int(loString(15)) * Int(loString(13)) + Int(loString(15)) * Int(loString(13)) * 0.1)
             End If
             ' An out-of-range payment is logged without setting either flag. It is therefore
             ' labelled as a warning, unless an earlier check on this row already set loRErrFlg.
