@@ -29,6 +29,7 @@ Public Class LibraryTests
         Assert.False(DateMethod.WarekiNumberStringToDateTimeNullable("5060").HasValue)    '桁数
         Assert.Equal(Date.MinValue, DateMethod.WarekiNumberStringToDateTime("x"))
         Assert.Equal(#2024-04-05#, DateMethod.WarekiAlphabetToDateTime("R 6/ 4/ 5", WarekiAlphabetFillType.SpaceFill).Value)
+        Assert.False(DateMethod.WarekiAlphabetToDateTime("R06/13/01", WarekiAlphabetFillType.ZeroFill).HasValue)
         Assert.Equal(#1989-01-08#, DateMethod.WarekiKanjiggyyMMddToDateTime("平成01年01月08日"))
     End Sub
 

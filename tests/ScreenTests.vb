@@ -80,6 +80,15 @@ Public Class ScreenTests
             menu.Cmd_Entry.PerformClick()
             Assert.Empty(c.Messages)
             Assert.Equal({"Frm_Entry"}, c.Dialogs)
+
+            '区分1で点数表コードがなければ入力画面を開かない
+            Dim rs As DAO.Recordset = gbSess.OpenRecordset("SELECT * FROM T_設定", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rs.Edit()
+            rs.Fields("tencd").Value = DBNull.Value
+            rs.Update()
+            menu.Cmd_Entry.PerformClick()
+            Assert.Equal({"設定機能にて、項目を設定してください。" & vbCr}, c.Messages)
+            Assert.Equal({"Frm_Entry"}, c.Dialogs)
         End Using
     End Sub
 

@@ -85,7 +85,7 @@ Friend Class Frm_Menu
                     ' require neither.
                     If Trim(.Fields("type").Value = 1) Then
                         If IsDBNull(.Fields("kencd").Value) Or .Fields("kencd").Value.ToString.Trim = "" Or _
-                                (IsDBNull(Trim(.Fields("tencd").Value)) Or (Trim(.Fields("tencd").Value) = "")) Then
+                                (IsDBNull(.Fields("tencd").Value) OrElse (Trim(.Fields("tencd").Value) = "")) Then
                             loStr = ""
                             loStr = loStr & "設定機能にて、項目を設定してください。" & vbCr
                             MsgBox(loStr, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "処理確認")
@@ -204,6 +204,7 @@ Friend Class Frm_Menu
 		If rs.EOF Then
 			MsgBox("該当データがありません。", MsgBoxStyle.Information, "該当件数チェック")
 			System.Windows.Forms.Cursor.Current = Cursors.Default
+			rs.Close()
 		Else
 			' gbSQL is assigned only when rows exist, and before the report runs.
 			gbSQL = loSQL
@@ -327,6 +328,7 @@ Friend Class Frm_Menu
                     .Edit()
                     .Fields("Ver").Value = 1.01
                     .Update()
+                    .Close()
                 End With
             End If
         End With
@@ -346,6 +348,7 @@ Friend Class Frm_Menu
                         .Edit()
                         .Fields("Ver").Value = 1.11
                         .Update()
+                        .Close()
                     End With
                     Exit Do
                 End If
@@ -368,6 +371,7 @@ Friend Class Frm_Menu
                     .Edit()
                     .Fields("Ver").Value = 1.12
                     .Update()
+                    .Close()
                 End With
             End If
         End With
@@ -500,6 +504,8 @@ Friend Class Frm_Menu
         ' File number 5 stays open for the whole loop. losubErrlog uses file number 4, so the log
         ' can be written while the CSV is open.
         FileOpen(5, loPath, Microsoft.VisualBasic.OpenMode.Input)
+        '途中で例外になっても、次のチェックで開けるよう Finally で閉じる
+        Try
 
         Dim loCBuf As String
         Dim loCnt As Short
@@ -640,7 +646,9 @@ Friend Class Frm_Menu
             loRCnt = loRCnt + 1
             loHDet = False
         Loop
-        FileClose(5)
+        Finally
+            FileClose(5)
+        End Try
 
 
         ' This is true after any logged entry, warnings included. The log is then opened in
@@ -784,7 +792,7 @@ Friend Class Frm_Menu
 						End If
 					End If
 				ElseIf loString(0) = 3 Then
-                    If Not IsNumeric(Microsoft.VisualBasic.Left(loString(3), 7)) And Not IsNumeric(Microsoft.VisualBasic.Right(loString(3), 1)) Then
+                    If Not IsNumeric(Microsoft.VisualBasic.Left(loString(3), 7)) Or Not IsNumeric(Microsoft.VisualBasic.Right(loString(3), 1)) Then
                         loRErrFlg = True
                         Call losubErrlog(2, "施術機関番号が数値ではない")
                         Exit Sub
@@ -832,7 +840,7 @@ Friend Class Frm_Menu
                     End If
                 End If
             ElseIf loString(0) = 4 Then
-                If Not IsNumeric(Microsoft.VisualBasic.Left(loString(2), 7)) And Not IsNumeric(Microsoft.VisualBasic.Right(loString(2), 1)) Then
+                If Not IsNumeric(Microsoft.VisualBasic.Left(loString(2), 7)) Or Not IsNumeric(Microsoft.VisualBasic.Right(loString(2), 1)) Then
                     loRErrFlg = True
                     Call losubErrlog(2, "施術機関番号が数値ではない")
                     Exit Sub
@@ -949,6 +957,7 @@ Friend Class Frm_Menu
                     If Not rs.EOF Then
                         loGNNNB = rs.Fields("name").Value
                     End If
+                    rs.Close()
 
                     loSYMDH = loGNNNB & Mid(loString(9), 2, 2) & "年" & VB6.Format(Mid(loString(9), 4, 2), "00") & "月"
 
@@ -1021,8 +1030,7 @@ Friend Class Frm_Menu
 
             '合計点数
             If Not IsNumeric(loString(15)) Then
-                ' Slot 15 is set to 0 before logging because losubErrlog applies Int to this slot,
-                ' and Int fails on non-numeric text.
+                ' Slot 15 is set to 0 before logging, so the log shows 0 for the non-numeric total.
                 loString(15) = 0
                 If loString(0) = 2 Then
                     loRErrFlg = True
@@ -1106,6 +1114,10 @@ Friend Class Frm_Menu
                 loRErrFlg = True
                 Call losubErrlog(2, "実診療年月の文字数不正")
                 Exit Sub
+            ElseIf Not WarekiNumberStringToDateTimeNullable(loString(17)).HasValue Then
+                loRErrFlg = True
+                Call losubErrlog(2, "実診療年月の年月不正")
+                Exit Sub
             Else
 
                 loSYMDH = loSTR & Mid(loString(4), 2, 2) & "年" & VB6.Format(Mid(loString(4), 4, 2), "00") & "月"
@@ -1117,6 +1129,7 @@ Friend Class Frm_Menu
                 If Not rs.EOF Then
                     loGNNNJ = rs.Fields("name").Value
                 End If
+                rs.Close()
 
                 loSYMD = loGNNNJ & Mid(loString(17), 2, 2) & "年" & VB6.Format(Mid(loString(17), 4, 2), "00") & "月"
 
@@ -1126,7 +1139,7 @@ Friend Class Frm_Menu
                     Call losubErrlog(2, "実診療年月が未来年月")
                     Exit Sub
                     '★実診療年月の修正 '2012.09.12
-                ElseIf WarekiNumberStringToDateTime(loString(4)) < WarekiNumberStringToDateTime("42404") Then
+                ElseIf WarekiNumberStringToDateTime(loString(17)) < WarekiNumberStringToDateTime("42404") Then
                     loRErrFlg = True
                     Call losubErrlog(2, "実診療年月が２４年３月以前")
                     Exit Sub
@@ -1207,14 +1220,14 @@ Friend Class Frm_Menu
                 End If
 
             Else
-                ' Blank amounts become "0" so the Int calls in the layout below do not fail. These
-                ' writes change the shared row array that the caller still holds.
-                If loString(15) = "" Then
+                ' Blank or non-numeric amounts become "0" so the Int calls in the layout below do not
+                ' fail. These writes change the shared row array that the caller still holds.
+                If Not IsNumeric(loString(15)) Then
                     loString(15) = "0"
                 Else
                     loString(15) = Int(loString(15))
                 End If
-                If loString(16) = "" Then
+                If Not IsNumeric(loString(16)) Then
                     loString(16) = "0"
                 Else
                     loString(16) = Int(loString(16))

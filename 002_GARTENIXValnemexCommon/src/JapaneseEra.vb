@@ -115,7 +115,7 @@ Public Class JapaneseEra
             Next
 
             ' The SortedDictionary orders eras by start date ascending. Two eras with the same
-            ' start date make Add throw, and the Catch turns that into Nothing.
+            ' start date make Add throw, and the Catch rethrows it with the cause.
             Dim sorted As New SortedDictionary(Of DateTime, JapaneseEraInfo)
             For Each era As JapaneseEraInfo In eraList
                 sorted.Add(era.StartDate, era)
@@ -132,7 +132,7 @@ Public Class JapaneseEra
             Next
             Return result
         Catch ex As Exception
-            Return Nothing
+            Throw New Exception("元号の設定(GrapeCityEra)が読めません", ex)
         End Try
     End Function
 

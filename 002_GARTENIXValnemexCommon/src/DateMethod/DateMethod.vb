@@ -781,9 +781,9 @@ Partial Public Module DateMethod
             Throw New ArgumentOutOfRangeException("fillType")
         End If
 
-        ' The rebuilt era-digit string is validated by WarekiNumberStringToDateTime, including its
-        ' era range check.
-        Return WarekiNumberStringToDateTime(value)
+        ' The rebuilt era-digit string is validated by WarekiNumberStringToDateTimeNullable,
+        ' including its era range check, so an impossible date returns Nothing.
+        Return WarekiNumberStringToDateTimeNullable(value)
 
     End Function
 End Module

@@ -12,6 +12,7 @@ Public Class MultiFileWriter
     Implements IDisposable
 
     Private _managedFiles As New Dictionary(Of String, StreamWriter)
+    Private _openOrder As New List(Of String)
     Private _MaxOpenNum As Integer
     Private _Encoding As System.Text.Encoding
     Private _disposed As Boolean = False
@@ -90,17 +91,19 @@ Public Class MultiFileWriter
 
         If _managedFiles.Count > _MaxOpenNum Then
             Dim oldKey As String = ""
-            For Each maybeOldKey As String In _managedFiles.Keys
+            For Each maybeOldKey As String In _openOrder
                 oldKey = maybeOldKey
                 Exit For
             Next
             _managedFiles(oldKey).Dispose()
             _managedFiles.Remove(oldKey)
+            _openOrder.Remove(oldKey)
         End If
 
         ' Files open in append mode, so a file that was closed and reopened continues at its end
         ' instead of being overwritten.
         _managedFiles.Add(msKey, My.Computer.FileSystem.OpenTextFileWriter(fullName, True, _Encoding))
+        _openOrder.Add(msKey)
         Return _managedFiles(msKey)
     End Function
 End Class
