@@ -13,16 +13,7 @@ Friend Class Frm_Csv
             Exit Sub
         End If
 
-        Dim rs As Recordset
-        rs = gbSess.OpenRecordset("SELECT request FROM T_設定", RecordsetTypeEnum.dbOpenSnapshot)
-        lbl_Request.Text = ""
-        If Not rs.EOF Then
-            If Not IsDBNull(rs.Fields("request").Value) Then
-                lbl_Request.Text = DateTimeToWarekiKanji(rs.Fields("request").Value, WarekiKanjiType.ggyyMM)
-            End If
-        End If
-        rs.Close()
-        rs = Nothing
+        lbl_Request.Text = lofncRequestKanji()
     End Sub
 
     ''' <summary>

@@ -13,16 +13,7 @@ Friend Class Frm_Demand
         End If
 
         ' 表示のたびに、設定マスタの請求月を和暦で表示する
-        Dim rs As Recordset
-        rs = gbSess.OpenRecordset("SELECT request FROM T_設定", RecordsetTypeEnum.dbOpenSnapshot)
-        lbl_Request.Text = ""
-        If Not rs.EOF Then
-            If Not IsDBNull(rs.Fields("request").Value) Then
-                lbl_Request.Text = DateTimeToWarekiKanji(rs.Fields("request").Value, WarekiKanjiType.ggyyMM)
-            End If
-        End If
-        rs.Close()
-        rs = Nothing
+        lbl_Request.Text = lofncRequestKanji()
         txt_Request.Text = ""
     End Sub
 

@@ -1,4 +1,5 @@
 Imports DAO
+Imports GARTENIX.Valnemex.Common.DateMethod.DateMethod
 
 ''' <summary>
 ''' 共通モジュール(起動、データベース接続、共通関数)
@@ -27,6 +28,22 @@ Module Mdl_Common
             gbSess = Nothing
         End If
     End Sub
+
+    ''' <summary>
+    ''' 設定マスタの請求月を和暦(ggyy年MM月)で返す。未設定なら空文字
+    ''' </summary>
+    Public Function lofncRequestKanji() As String
+        Dim rs As Recordset
+        lofncRequestKanji = ""
+        rs = gbSess.OpenRecordset("SELECT request FROM T_設定", RecordsetTypeEnum.dbOpenSnapshot)
+        If Not rs.EOF Then
+            If Not IsDBNull(rs.Fields("request").Value) Then
+                lofncRequestKanji = DateTimeToWarekiKanji(rs.Fields("request").Value, WarekiKanjiType.ggyyMM)
+            End If
+        End If
+        rs.Close()
+        rs = Nothing
+    End Function
 
     ''' <summary>
     ''' 医療機関番号のチェックデジット(県2桁・点数表1桁・コード6桁の9桁から求める)
