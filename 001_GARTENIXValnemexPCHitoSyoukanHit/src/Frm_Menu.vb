@@ -477,13 +477,13 @@ Friend Class Frm_Menu
                 loFileNM = loFileNM & VB6.Format(rs.Fields("Kencd").Value, "00") _
                 & rs.Fields("tencd").Value _
                 & VB6.Format(rs.Fields("no").Value, "0000000") _
-                & "-2-" & DateTimeToWarekiNumberString(DateAdd(DateInterval.Month, -1, rs.Fields("request").Value), CType(1, WarekiNumberStringType)).Substring(1) & ".CSV"
+                & "-2-" & DateTimeToWarekiNumberString(DateAdd(DateInterval.Month, -1, rs.Fields("request").Value), WarekiNumberStringType.ggyyMM).Substring(1) & ".CSV"
             Else
                 'ひと県内コードのゼロパディング問題改修[H30.11.20]-------
                 loFileNM = ""
                 loFileNM = loFileNM & VB6.Format(rs.Fields("no").Value, "0000000") & "-"
                 loFileNM = loFileNM & rs.Fields("eda").Value _
-                            & "-2-" & DateTimeToWarekiNumberString(DateAdd(DateInterval.Month, -1, rs.Fields("request").Value), CType(1, WarekiNumberStringType)).Substring(1) & ".CSV"
+                            & "-2-" & DateTimeToWarekiNumberString(DateAdd(DateInterval.Month, -1, rs.Fields("request").Value), WarekiNumberStringType.ggyyMM).Substring(1) & ".CSV"
             End If
             loPath = loPath & "\" & loFileNM
             ' The request month read here is the base date for every month check in lofncStrCheck.
@@ -692,8 +692,8 @@ Friend Class Frm_Menu
 		' than the request month is an error. A month that differs from the month before is a
 		' warning.
 		RTNY = loHouYmd
-        loSYMD = DateTimeToWarekiKanji(RTNY, CType(2, WarekiKanjiType))
-        loSYMD2 = DateTimeToWarekiNumberString(RTNY, CType(1, WarekiNumberStringType))
+        loSYMD = DateTimeToWarekiKanji(RTNY, WarekiKanjiType.ggyyMM)
+        loSYMD2 = DateTimeToWarekiNumberString(RTNY, WarekiNumberStringType.ggyyMM)
         ' This assumes the kanji form starts with a two-character era name, with the year at
         ' positions 2–3 and the month at 5–6.
         loGNNN = loSYMD.Substring(0, 2) & ""
@@ -714,8 +714,8 @@ Friend Class Frm_Menu
 		'請求月の前月分を求めるため請求月を１引く
 		'※請求月が２月から１２月なら請求月より１月前に、請求月が１月なら前年１２月にする
 		RTNY = DateAdd(DateInterval.Month, -1, RTNY)
-        loSYMD = DateTimeToWarekiKanji(RTNY, CType(2, WarekiKanjiType))
-        loSYMD2H = DateTimeToWarekiNumberString(RTNY, CType(1, WarekiNumberStringType))
+        loSYMD = DateTimeToWarekiKanji(RTNY, WarekiKanjiType.ggyyMM)
+        loSYMD2H = DateTimeToWarekiNumberString(RTNY, WarekiNumberStringType.ggyyMM)
         loGNNNH = loSYMD.Substring(0, 2) & ""
 		loYYYYH = loSYMD.Substring(2, 2) & ""
 		loMONNH = loSYMD.Substring(5, 2) & ""
