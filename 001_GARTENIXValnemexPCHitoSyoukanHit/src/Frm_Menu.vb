@@ -509,8 +509,6 @@ Friend Class Frm_Menu
 
         Dim loCBuf As String
         Dim loCnt As Short
-        Dim loDebug As String
-        Dim loCnt1 As Short
         Dim loCnt2 As Short
         Dim loHDet As Boolean   'ヘッダー用：True　明細：False
         Dim loHflg As Boolean   'ヘッダー行エラーチェック
@@ -533,7 +531,6 @@ Friend Class Frm_Menu
 
                 loCBuf = Replace(loRec, """", "")
 
-                loCnt1 = 0
                 loCnt = 0
                 loGyoCnt = 0
                 ' Quotes are stripped before splitting, so a quoted field cannot carry a comma.
@@ -541,9 +538,7 @@ Friend Class Frm_Menu
                 ' loString(2). A header must have exactly six fields; for example, "a,b,c,d,e,f"
                 ' fills slots 0, 2, 3, 4, 5 and 6.
                 Do
-                    loDebug = ","
-                    loCnt1 = 1
-                    loCnt2 = InStr(loCnt1, loCBuf, loDebug)
+                    loCnt2 = InStr(loCBuf, ",")
                     If loCnt2 = 0 Then
                         If loCnt < 6 Then
                             loRErrFlg = True
@@ -555,7 +550,7 @@ Friend Class Frm_Menu
                     ElseIf loCnt2 = 1 Then
                         loString(loCnt) = ""
                     Else
-                        loString(loCnt) = Mid(loCBuf, loCnt1, loCnt2 - loCnt1)
+                        loString(loCnt) = Mid(loCBuf, 1, loCnt2 - 1)
                     End If
                     If loCnt = 5 Then
                         ' Slot 5 holds the header's record count and must be numeric text, because
@@ -563,10 +558,9 @@ Friend Class Frm_Menu
                         loGyoCnt = CInt(loString(5))
                     End If
 
-                    ' This drops the field and its comma. loCnt1 is always 1 here, so the call
-                    ' amounts to Mid(loCBuf, loCnt2 + 1).
-                    loCBuf = Mid(loCBuf, loCnt2 + loCnt1)
-                    loCnt = CShort(loCnt + 1)
+                    ' This drops the field and its comma.
+                    loCBuf = Mid(loCBuf, loCnt2 + 1)
+                    loCnt = loCnt + 1
 
                     If loCnt = 1 Then
                         loCnt = 2
@@ -595,14 +589,11 @@ Friend Class Frm_Menu
 
                 loCBuf = Replace(loRec, """", "")
 
-                loCnt1 = 0
                 loCnt = 0
                 ' A detail row must have exactly nineteen fields, filling slots 0 and 2 through
                 ' 19. Fewer or more fields is an error, and the row is not checked further.
                 Do
-                    loDebug = ","
-                    loCnt1 = CShort(1)
-                    loCnt2 = CShort(InStr(loCnt1, loCBuf, loDebug))
+                    loCnt2 = InStr(loCBuf, ",")
                     If loCnt2 = 0 Then
                         If loCnt < 19 Then
                             loRErrFlg = True
@@ -618,11 +609,11 @@ Friend Class Frm_Menu
                     ElseIf loCnt2 = 1 Then
                         loString(loCnt) = ""
                     Else
-                        loString(loCnt) = Mid(loCBuf, loCnt1, loCnt2 - loCnt1)
+                        loString(loCnt) = Mid(loCBuf, 1, loCnt2 - 1)
                     End If
 
-                    loCBuf = Mid(loCBuf, loCnt2 + loCnt1)
-                    loCnt = CShort(loCnt + 1)
+                    loCBuf = Mid(loCBuf, loCnt2 + 1)
+                    loCnt = loCnt + 1
 
                     If loCnt = 1 Then
                         loCnt = 2
