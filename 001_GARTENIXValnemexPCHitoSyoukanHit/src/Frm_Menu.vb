@@ -83,7 +83,7 @@ Friend Class Frm_Menu
                 Else
                     ' Type 1 also requires kencd and tencd. Type 2 requires eda. Other types
                     ' require neither.
-                    If Trim(.Fields("type").Value = 1) Then
+                    If .Fields("type").Value = 1 Then
                         If IsDBNull(.Fields("kencd").Value) Or .Fields("kencd").Value.ToString.Trim = "" Or _
                                 (IsDBNull(.Fields("tencd").Value) OrElse (Trim(.Fields("tencd").Value) = "")) Then
                             loStr = ""
@@ -91,7 +91,7 @@ Friend Class Frm_Menu
                             MsgBox(loStr, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "処理確認")
                             wkErrFlg = True
                         End If
-                    ElseIf Trim(.Fields("type").Value = 2) Then
+                    ElseIf .Fields("type").Value = 2 Then
                         If IsDBNull(.Fields("eda").Value) Or .Fields("eda").Value.ToString.Trim = "" Then
                             loStr = ""
                             loStr = loStr & "設定機能にて、項目を設定してください。" & vbCr
@@ -245,14 +245,14 @@ Friend Class Frm_Menu
                 errStr = errStr & "設定機能にて、項目を設定してください。" & vbCr
                 MsgBox(errStr, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "処理確認")
             Else
-                If Trim(rs.Fields("type").Value = 1) Then
+                If rs.Fields("type").Value = 1 Then
                     If IsDBNull(rs.Fields("kencd").Value) Or rs.Fields("kencd").Value.ToString.Trim = "" Or _
                             (IsDBNull(rs.Fields("tencd").Value) OrElse (Trim(rs.Fields("tencd").Value) = "")) Then
                         errStr = ""
                         errStr = errStr & "設定機能にて、項目を設定してください。" & vbCr
                         MsgBox(errStr, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "処理確認")
                     End If
-                ElseIf Trim(rs.Fields("type").Value = 2) Then
+                ElseIf rs.Fields("type").Value = 2 Then
                     If IsDBNull(rs.Fields("eda").Value) Or rs.Fields("eda").Value.ToString.Trim = "" Then
                         errStr = ""
                         errStr = errStr & "設定機能にて、項目を設定してください。" & vbCr
@@ -281,9 +281,6 @@ Friend Class Frm_Menu
 		rs = Nothing
 	End Sub
 	Private Sub Frm_Menu_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-		Dim Cancel As Boolean = eventArgs.Cancel
-		Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
-		
 		' The shared connection is released when the menu closes.
 		Call lofncDisConnect()
 	End Sub
@@ -687,9 +684,9 @@ Friend Class Frm_Menu
         loSYMD2 = DateTimeToWarekiNumberString(RTNY, WarekiNumberStringType.ggyyMM)
         ' This assumes the kanji form starts with a two-character era name, with the year at
         ' positions 2–3 and the month at 5–6.
-        loGNNN = loSYMD.Substring(0, 2) & ""
-		loYYYY = loSYMD.Substring(2, 2) & ""
-		loMONN = loSYMD.Substring(5, 2) & ""
+        loGNNN = loSYMD.Substring(0, 2)
+		loYYYY = loSYMD.Substring(2, 2)
+		loMONN = loSYMD.Substring(5, 2)
 		loSQL = ""
 		loSQL = loSQL & "SELECT * FROM T_元号 " & vbCr
 		loSQL = loSQL & " WHERE name = '" & loGNNN & "'"
@@ -707,9 +704,9 @@ Friend Class Frm_Menu
 		RTNY = DateAdd(DateInterval.Month, -1, RTNY)
         loSYMD = DateTimeToWarekiKanji(RTNY, WarekiKanjiType.ggyyMM)
         loSYMD2H = DateTimeToWarekiNumberString(RTNY, WarekiNumberStringType.ggyyMM)
-        loGNNNH = loSYMD.Substring(0, 2) & ""
-		loYYYYH = loSYMD.Substring(2, 2) & ""
-		loMONNH = loSYMD.Substring(5, 2) & ""
+        loGNNNH = loSYMD.Substring(0, 2)
+		loYYYYH = loSYMD.Substring(2, 2)
+		loMONNH = loSYMD.Substring(5, 2)
 		loSQL = ""
 		loSQL = loSQL & "SELECT * FROM T_元号 " & vbCr
 		loSQL = loSQL & " WHERE name = '" & loGNNNH & "'"
