@@ -404,10 +404,6 @@ Partial Public Module DateMethod
         ' The return type is DateTime, so every Return Nothing in this function yields
         ' Date.MinValue, not null.
         If value = 0 Then
-            Return Nothing '重複
-        End If
-
-        If value = 0 Then
             Return Nothing
         End If
 
