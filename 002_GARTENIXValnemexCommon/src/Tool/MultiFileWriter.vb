@@ -90,11 +90,7 @@ Public Class MultiFileWriter
         End If
 
         If _managedFiles.Count > _MaxOpenNum Then
-            Dim oldKey As String = ""
-            For Each maybeOldKey As String In _openOrder
-                oldKey = maybeOldKey
-                Exit For
-            Next
+            Dim oldKey As String = _openOrder(0)
             _managedFiles(oldKey).Dispose()
             _managedFiles.Remove(oldKey)
             _openOrder.Remove(oldKey)
