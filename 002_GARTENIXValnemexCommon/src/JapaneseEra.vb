@@ -19,24 +19,24 @@ Public Class JapaneseEra
         End If
 
         '該当ディレクトリにcmsetting.txtがあるかチェック
-        Dim IsExitFileValue As Boolean
+        Dim IsExistFileValue As Boolean
         Try
             _EraList = GetEraDataFromWeb()
-            IsExitFileValue = True
+            IsExistFileValue = True
         Catch ex As FileNotFoundException
             ' Only a missing CMSetting.txt means the service is not configured; any other missing
             ' file is rethrown, wrapped.
             If ex.Message.Contains("CMSetting.txt") Then
-                IsExitFileValue = False
+                IsExistFileValue = False
             Else
                 Throw New Exception("想定外のFileNotFoundException", ex)
             End If
         Catch ex As WebException
             ' A failed download or service call also falls back to the configuration file.
-            IsExitFileValue = False
+            IsExistFileValue = False
         End Try
 
-        If Not IsExitFileValue Then
+        If Not IsExistFileValue Then
             _EraList = GetEraData()
         End If
     End Sub
