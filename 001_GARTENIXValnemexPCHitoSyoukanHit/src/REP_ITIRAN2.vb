@@ -108,12 +108,12 @@ Public Class REP_ITIRAN2
     Private Sub PageHeader_Format(ByVal sender As Object, ByVal e As EventArgs) Handles PageHeader.Format
         ' This takes the first character of the era-letter form and uses it in place of the first
         ' two characters of the kanji form.
-        Dim wgraings As String = DateMethod.DateTimeToWarekiAlphabet(gbRequest, DateMethod.WarekiAlphabetType.ggyyMM).Substring(0, 1)
-        lbl請求月.Text = wgraings & DateMethod.DateTimeToWarekiKanji(gbRequest, DateMethod.WarekiKanjiType.ggyyMM).Substring(2)
+        Dim wGengo As String = DateMethod.DateTimeToWarekiAlphabet(gbRequest, DateMethod.WarekiAlphabetType.ggyyMM).Substring(0, 1)
+        lbl請求月.Text = wGengo & DateMethod.DateTimeToWarekiKanji(gbRequest, DateMethod.WarekiKanjiType.ggyyMM).Substring(2)
 
         Dim wDate As Date = Now()
-        wgraings = DateMethod.DateTimeToWarekiAlphabet(wDate, DateMethod.WarekiAlphabetType.ggyyMM).Substring(0, 1)
-        lbl印刷日.Text = wgraings & DateMethod.DateTimeToWarekiKanji(wDate, DateMethod.WarekiKanjiType.ggyyMMdd).Substring(2)
+        wGengo = DateMethod.DateTimeToWarekiAlphabet(wDate, DateMethod.WarekiAlphabetType.ggyyMM).Substring(0, 1)
+        lbl印刷日.Text = wGengo & DateMethod.DateTimeToWarekiKanji(wDate, DateMethod.WarekiKanjiType.ggyyMMdd).Substring(2)
 
         fldPage.Text = PageNumber
 
