@@ -73,7 +73,7 @@ Public Class REP_ITIRAN2
         loGyoNo = loGyoNo + 1
         fldNO.Text = loGyoNo
         fld氏名.Text = "" & loRS.Fields("氏名").Value
-        fld生年月日.Text = CStr(DateMethod.DateTimeToWarekiAlphabet(loRS.Fields("生年月日").Value)).Replace("/", ".") & ""
+        fld生年月日.Text = CStr(DateMethod.DateTimeToWarekiAlphabet(loRS.Fields("生年月日").Value)).Replace("/", ".")
         fld市町村.Text = "" & loRS.Fields("市町村").Value
         fld受給NO.Text = "" & loRS.Fields("受給NO").Value
         fld保険.Text = "" & loRS.Fields("保険").Value
@@ -88,7 +88,7 @@ Public Class REP_ITIRAN2
         End If
 
         fld自己負担額.Text = "\" & Format(loRS.Fields("自己負担額").Value, "#,###,###,###")
-        fld実診療年月.Text = CStr(DateMethod.DateTimeToWarekiAlphabet(loRS.Fields("実診療年月").Value, DateMethod.WarekiAlphabetType.ggyyMM)).Replace("/", ".") & ""
+        fld実診療年月.Text = CStr(DateMethod.DateTimeToWarekiAlphabet(loRS.Fields("実診療年月").Value, DateMethod.WarekiAlphabetType.ggyyMM)).Replace("/", ".")
         fld診療科.Text = "" & loRS.Fields("診療科").Value
         fld公費1.Text = "" & loRS.Fields("公費1").Value
         fld公費2.Text = "" & loRS.Fields("公費2").Value

@@ -354,11 +354,11 @@ Public Module Method
         End If
         Try
             ' Non-COM objects are not released, but the caller's variable is still cleared.
-            If System.Runtime.InteropServices.Marshal.IsComObject(CType(objCom, Object)) Then
+            If System.Runtime.InteropServices.Marshal.IsComObject(objCom) Then
                 If force Then
-                    restCnt = System.Runtime.InteropServices.Marshal.FinalReleaseComObject(CType(objCom, Object))
+                    restCnt = System.Runtime.InteropServices.Marshal.FinalReleaseComObject(objCom)
                 Else
-                    restCnt = System.Runtime.InteropServices.Marshal.ReleaseComObject(CType(objCom, Object))
+                    restCnt = System.Runtime.InteropServices.Marshal.ReleaseComObject(objCom)
                 End If
             End If
         Finally

@@ -82,7 +82,7 @@ Public Class Count
                             ' Under an hour the minutes round up: 150 seconds gives 3 分.
                             stResult &= "残り " & CStr(Convert.ToInt32(m_RestTime) \ 60 + 1) & " 分"
                         Else
-                            stResult &= "残り " & CStr(Int(Convert.ToInt32(m_RestTime))) & " 秒"
+                            stResult &= "残り " & CStr(Convert.ToInt32(m_RestTime)) & " 秒"
                         End If
                     End If
 
